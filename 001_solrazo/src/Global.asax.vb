@@ -14,6 +14,12 @@ Partial Public Class [Global]
 
     End Sub
 
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        components = New System.ComponentModel.Container()
+    End Sub
+
 #End Region
 
     Sub Application_Start(ByVal sender As Object, ByVal e As EventArgs)
