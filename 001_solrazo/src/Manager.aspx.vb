@@ -21,14 +21,14 @@ Public Class Manager
     End Sub
 
     Private Sub btnca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnca.Click
-        Response.Redirect("newaccount.aspx")
+        Response.Redirect("../vallavex/newaccount.aspx")
     End Sub
 
     Private Sub btnua_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnua.Click
-        Response.Redirect("update.aspx")
+        Response.Redirect("../vallavex/updateaccount.aspx")
     End Sub
 
     Private Sub btnde_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnde.Click
-        Response.Redirect("close.aspx")
+        Response.Redirect("../vallavex/closeaccount.aspx")
     End Sub
 End Class

@@ -31,7 +31,7 @@ Public Class closeaccount
         'Put user code to initialize the page here
     End Sub
     Private Sub btnsub_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsub.Click
-        Dim constr As String = "server=server;uid=sa;pwd=;database=bankdata"
+        Dim constr As String = "server=server;uid=sa;pwd=;database=evtera"
         Dim strsql As String = "delete newaccount where acno=@acno and acpwd=@pwd"
         Dim objcon As SqlConnection = New SqlConnection(constr)
         Dim objcmd As SqlCommand = New SqlCommand(strsql, objcon)

@@ -73,7 +73,7 @@ namespace taldetra
 			cmd.Parameters.Add("@no",int.Parse(txtno.Text));
 			cmd.Parameters.Add("@nf",txtnf.Text);
 			cmd.Parameters.Add("@lf",txtlf.Text);
-			cmd.Parameters.Add("@ad",txtad.Text);
+			cmd.Parameters.Add("@ad",TextBox4.Text);
 			cmd.Parameters.Add("@ba",int.Parse(txtba.Text));
 			cmd.Parameters.Add("@dp",DateTime.Parse(txtdp.Text));
 			cmd.ExecuteNonQuery();
@@ -85,7 +85,7 @@ namespace taldetra
 			txtno.Text="";
 			txtnf.Text="";
 			txtlf.Text="";
-			txtad.Text="";
+			TextBox4.Text="";
 			txtba.Text="";
 			txtdp.Text="";
 			message.Text="";

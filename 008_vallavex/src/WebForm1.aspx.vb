@@ -54,4 +54,9 @@ Public Class WebForm1
         con.Close()
 
     End Sub
+
+    Private Sub btncan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncan.Click
+        txtuid.Text = ""
+        txtpwd.Text = ""
+    End Sub
 End Class

@@ -1,0 +1,21 @@
+<%@ Page Language="C#" AutoEventWireup="false" Inherits="world.newaccount" %>
+<html>
+<head><title>New Account</title></head>
+<body>
+<form id="Form1" method="post" runat="server">
+<asp:Label id="Label1" runat="server">Open New Account</asp:Label><br>
+<asp:Label id="Label2" runat="server">Name</asp:Label> <asp:TextBox id="txtuid" runat="server" /><br>
+<asp:Label id="Label3" runat="server">Password</asp:Label> <asp:TextBox id="txtpwd" runat="server" TextMode="Password" /><br>
+<asp:Label id="Label4" runat="server">Account No</asp:Label> <asp:TextBox id="txtacno" runat="server" /><br>
+<asp:Label id="Label5" runat="server">Opening Date</asp:Label> <asp:TextBox id="txtaod" runat="server" /><br>
+<asp:Label id="Label6" runat="server">Account Type</asp:Label>
+<asp:DropDownList id="ddlactype" runat="server">
+<asp:ListItem>Savings</asp:ListItem>
+<asp:ListItem>Current</asp:ListItem>
+</asp:DropDownList><br>
+<asp:Label id="Label8" runat="server">Opening Balance</asp:Label> <asp:TextBox id="txtobal" runat="server" /><br>
+<asp:Button id="btnsub" runat="server" Text="Submit" /> <asp:Button id="btncan" runat="server" Text="Cancel" /><br>
+<asp:Label id="Label7" runat="server" />
+</form>
+</body>
+</html>
