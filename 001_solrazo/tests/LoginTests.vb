@@ -1,0 +1,36 @@
+' 001_solrazo through the web host: the login (WebForm1) and the Manager page.
+Public Class LoginTests
+    Private Shared Function LogIn(uid As String, pwd As String, cat As String) As WebForm
+        Return WebForm.Open("solrazo/WebForm1.aspx").Post("btnlog", "txtuid=" & uid, "txtpwd=" & pwd, "ddlcat=" & cat)
+    End Function
+
+    <Fact>
+    Public Sub ManagerLogsInToManagerPage()
+        Assert.Equal("/solrazo/Manager.aspx", LogIn("manager1", "mpass", "Manager").Location)
+    End Sub
+
+    <Fact>
+    Public Sub CashierLogsInToCashierPage()
+        Assert.Equal("/solrazo/Cashier.aspx", LogIn("cashier1", "cpass", "Cashier").Location)
+    End Sub
+
+    <Fact>
+    Public Sub WrongPasswordShowsInvalidDetails()
+        Dim page = LogIn("manager1", "wrong", "Manager")
+        Assert.Null(page.Location)
+        Assert.Equal("Invalid Details", page.Text("Label5"))
+    End Sub
+
+    <Fact>
+    Public Sub CancelClearsUserId()
+        Assert.Equal("", WebForm.Open("solrazo/WebForm1.aspx").Post("btncan", "txtuid=manager1", "txtpwd=mpass").Text("txtuid"))
+    End Sub
+
+    <Fact>
+    Public Sub ManagerButtonsOpenTheVallavexAccountPages()
+        Dim manager = WebForm.Open("solrazo/Manager.aspx")
+        Assert.Equal("/vallavex/newaccount.aspx", manager.Post("btnca").Location)
+        Assert.Equal("/vallavex/updateaccount.aspx", manager.Post("btnua").Location)
+        Assert.Equal("/vallavex/closeaccount.aspx", manager.Post("btnde").Location)
+    End Sub
+End Class
