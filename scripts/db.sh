@@ -1,7 +1,7 @@
 #!/usr/bin/env bash
 # Database side: points host name "server" at this machine, starts PostgreSQL, creates each part's
 # database from the schema file in its src/ (NNN_part/src/<database>.sql) and starts the SQL Server
-# stand-in (stubs/sqlserver) on 127.0.0.1:1433. With --fresh the databases are made anew.
+# stand-in (stubs/sqlserver) on 127.0.0.1:1433.
 set -euo pipefail
 top=$(cd "$(dirname "$0")/.." && pwd)
 run=$top/.run
@@ -12,7 +12,6 @@ me=$(id -un)
 runuser -u postgres -- psql -tAc "select 1 from pg_roles where rolname='$me'" | grep -q 1 || runuser -u postgres -- createuser -s "$me"
 for schema in "$top"/0*/src/*.sql; do
   db=$(basename "$schema" .sql)
-  [ "${1:-}" = --fresh ] && dropdb --if-exists --force "$db"
   if ! psql -d postgres -tAc "select 1 from pg_database where datname='$db'" | grep -q 1; then
     createdb "$db"
     psql -q -v ON_ERROR_STOP=1 -d "$db" -f "$schema"
