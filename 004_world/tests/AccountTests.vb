@@ -45,11 +45,15 @@ Public Class AccountTests
     End Sub
 
     <Fact>
-    Public Sub CloseNeedsTheRightPasswordAndDeletes()
+    Public Sub CloseNeedsTheRightPasswordAndDeletesAndCancelClears()
         OpenAccount(Number & "4")
         Dim close = WebForm.Open("world/closeaccount.aspx")
         Assert.Equal("Account No or Password is wrong", close.Post("btnsub", "txtacno=" & Number & "4", "txtpwd=bad").Text("Label3"))
-        Assert.Equal("Account Deleted...", close.Post("btnsub", "txtacno=" & Number & "4", "txtpwd=pw1").Text("Label3"))
+        Dim closed = close.Post("btnsub", "txtacno=" & Number & "4", "txtpwd=pw1")
+        Assert.Equal("Account Deleted...", closed.Text("Label3"))
         Assert.Equal("Record Doen't Exist", Search(Number & "4").Text("Label8"))
+        Dim cancelled = closed.Post("btncan", "txtacno=" & Number & "4")
+        Assert.Equal("", cancelled.Text("txtacno"))
+        Assert.False(cancelled.Disabled("btnsub"))
     End Sub
 End Class

@@ -56,7 +56,7 @@ Public Class VallavexTests
     End Sub
 
     <Fact>
-    Public Sub SubmitUpdatesTheAccount()
+    Public Sub SubmitUpdatesTheAccountAndCancelClears()
         OpenAccount(Number & "3")
         Dim found = Search(Number & "3")
         Dim updated = found.Post("btnsub", "txtacno=" & Number & "3", "txtaname=Bob", "txtuname=bob", "txtpwd=pw1", "txtcpwd=pw1",
@@ -64,13 +64,19 @@ Public Class VallavexTests
         Assert.Equal("Account Updated...", updated.Text("lblmsg"))
         Dim again = Search(Number & "3")
         Assert.Equal({"Bob", "bob", "Savings", "900"}, {again.Text("txtaname"), again.Text("txtuname"), again.Text("ddlatype"), again.Text("txtobal")})
+        Dim cancelled = updated.Post("btncan", "txtacno=" & Number & "3", "txtaname=Bob")
+        Assert.Equal("", cancelled.Text("txtacno") & cancelled.Text("txtaname") & cancelled.Text("lblmsg"))
+        Assert.False(cancelled.Disabled("btnser") Or cancelled.Disabled("btnsub"))
     End Sub
 
     <Fact>
-    Public Sub CloseDeletesTheAccount()
+    Public Sub CloseDeletesTheAccountAndCancelClears()
         OpenAccount(Number & "4")
         Dim closed = WebForm.Open("vallavex/closeaccount.aspx").Post("btnsub", "txtacno=" & Number & "4", "txtpwd=pw1")
         Assert.Equal("Account Closed...", closed.Text("lblmsg"))
         Assert.Equal("Wrong Account No...", Search(Number & "4").Text("lblmsg"))
+        Dim cancelled = closed.Post("btncan", "txtacno=" & Number & "4")
+        Assert.Equal("", cancelled.Text("txtacno"))
+        Assert.False(cancelled.Disabled("btnsub"))
     End Sub
 End Class
