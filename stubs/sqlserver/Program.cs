@@ -238,7 +238,7 @@ namespace SqlServerStandIn
 
         // Runs one statement (or batch) in PostgreSQL; its DONE tokens say more follows, the caller ends the
         // reply. A procedure call's returned row gives its output parameters.
-        void Execute(BinaryWriter w, string sql, List<Param> ps, byte doneToken, bool rpcCall)
+        void Execute(BinaryWriter w, string sql, List<Param> ps, byte doneToken, bool procedure)
         {
             var outputs = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase);
             try
@@ -252,7 +252,7 @@ namespace SqlServerStandIn
                         do
                         {
                             if (r.FieldCount == 0) continue;
-                            if (rpcCall)
+                            if (procedure)
                             {
                                 if (r.Read()) for (int i = 0; i < r.FieldCount; i++) outputs[r.GetName(i)] = r.GetValue(i);
                                 continue;
@@ -262,7 +262,7 @@ namespace SqlServerStandIn
                             Done(w, doneToken, 0x0011, 0xC1, rows);
                         } while (r.NextResult());
                         int affected = r.RecordsAffected;
-                        if (!sets && !rpcCall) Done(w, doneToken, (ushort)(affected >= 0 ? 0x0011 : 0x0001), 0xC3, Math.Max(affected, 0));
+                        if (!sets && !procedure) Done(w, doneToken, (ushort)(affected >= 0 ? 0x0011 : 0x0001), 0xC3, Math.Max(affected, 0));
                     }
                 }
             }
@@ -272,7 +272,7 @@ namespace SqlServerStandIn
                 Done(w, doneToken, 0x0003, 0, 0);
                 return;
             }
-            if (!rpcCall) return;
+            if (!procedure) return;
             w.Write((byte)0x79); w.Write(0);
             for (int i = 0; i < ps.Count; i++)
             {
