@@ -1,4 +1,5 @@
 <%@ Page Language="C#" %>
+<% if ((string)Session["cat"] != "Cashier") Response.Redirect("WebForm1.aspx"); %>
 <html>
 <head><title>Cashier</title></head>
 <body>

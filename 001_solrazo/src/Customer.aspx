@@ -1,4 +1,5 @@
 <%@ Page Language="C#" %>
+<% if ((string)Session["cat"] != "Customer") Response.Redirect("WebForm1.aspx"); %>
 <html>
 <head><title>Customer</title></head>
 <body>

@@ -18,6 +18,7 @@ Public Class Manager
 
     Private Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Put user code to initialize the page here
+        If Session("cat") <> "Manager" Then Response.Redirect("WebForm1.aspx")
     End Sub
 
     Private Sub btnca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnca.Click

@@ -24,7 +24,7 @@ Public Class WebForm1
         Dim str, strsql As String
         Dim conn As SqlClient.SqlConnection
         Dim cmd As SqlClient.SqlCommand
-        str = "server=server;uid=sa;pwd=;Database=obtero"
+        str = ConfigurationManager.ConnectionStrings("obtero").ConnectionString
         strsql = "Select * from users where uid =@log and pwd=@pas and cat=@cat"
         conn = New SqlClient.SqlConnection(str)
         cmd = New SqlClient.SqlCommand(strsql, conn)
@@ -38,6 +38,7 @@ Public Class WebForm1
             If dr.Read = False Then
                 Label5.Text = "Invalid Details"
             Else
+                Session("cat") = ddlcat.SelectedItem.Value
                 If ddlcat.SelectedItem.Value = "Manager" Then
                     Response.Redirect("Manager.aspx")
                 ElseIf ddlcat.SelectedItem.Value = "Cashier" Then

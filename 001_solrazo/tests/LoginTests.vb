@@ -27,8 +27,16 @@ Public Class LoginTests
     End Sub
 
     <Fact>
+    Public Sub RolePagesOpenOnlyAfterTheirLogin()
+        Assert.Equal("/solrazo/WebForm1.aspx", WebForm.Open("solrazo/Manager.aspx").Location)
+        Dim cashier = LogIn("cashier1", "cpass", "Cashier").Cookies
+        Assert.Null(WebForm.Open("solrazo/Cashier.aspx", cashier).Location)
+        Assert.Equal("/solrazo/WebForm1.aspx", WebForm.Open("solrazo/Manager.aspx", cashier).Location)
+    End Sub
+
+    <Fact>
     Public Sub ManagerButtonsOpenTheVallavexAccountPages()
-        Dim manager = WebForm.Open("solrazo/Manager.aspx")
+        Dim manager = WebForm.Open("solrazo/Manager.aspx", LogIn("manager1", "mpass", "Manager").Cookies)
         Assert.Equal("/vallavex/newaccount.aspx", manager.Post("btnca").Location)
         Assert.Equal("/vallavex/updateaccount.aspx", manager.Post("btnua").Location)
         Assert.Equal("/vallavex/closeaccount.aspx", manager.Post("btnde").Location)

@@ -2,15 +2,22 @@ Imports System.Net
 Imports System.Text.RegularExpressions
 
 ' A page of a site on the web host (http://127.0.0.1:8080/), posted as a browser posts its form:
-' with the page's hidden view state and event validation fields, the given fields and the button.
+' with the page's hidden view state and event validation fields, the given fields and the button,
+' and the cookies (the session's among them) that the site has set.
 Public Class WebForm
     Public Url As String
     Public Html As String
     Public Location As String
+    Public Cookies As CookieContainer
 
-    Public Shared Function Open(page As String) As WebForm
-        Dim url = "http://127.0.0.1:8080/" & page
-        Return New WebForm With {.Url = url, .Html = New WebClient().DownloadString(url)}
+    Public Shared Function Open(page As String, Optional cookies As CookieContainer = Nothing) As WebForm
+        Dim form = New WebForm With {.Url = "http://127.0.0.1:8080/" & page, .Cookies = If(cookies, New CookieContainer())}
+        Return form.Send("GET", Nothing)
+    End Function
+
+    ' Connections open to the SQL Server stand-in on port 1433 (0599), as the machine's TCP table lists them.
+    Public Shared Function StandInConnections() As Integer
+        Return Regex.Matches(IO.File.ReadAllText("/proc/net/tcp"), "^\s*\d+: [0-9A-F]{8}:0599 [0-9A-F]{8}:[0-9A-F]{4} 01 ", RegexOptions.Multiline).Count
     End Function
 
     ' fields: "name=value"
@@ -23,17 +30,24 @@ Public Class WebForm
             body.Add(f.Substring(0, f.IndexOf("="c)) & "=" & Uri.EscapeDataString(f.Substring(f.IndexOf("="c) + 1)))
         Next
         body.Add(button & "=" & button)
+        Return Send("POST", String.Join("&", body))
+    End Function
+
+    Private Function Send(method As String, body As String) As WebForm
         Dim request = CType(WebRequest.Create(Url), HttpWebRequest)
-        request.Method = "POST"
+        request.Method = method
         request.AllowAutoRedirect = False
-        request.ContentType = "application/x-www-form-urlencoded"
-        Dim bytes = System.Text.Encoding.UTF8.GetBytes(String.Join("&", body))
-        Using s = request.GetRequestStream()
-            s.Write(bytes, 0, bytes.Length)
-        End Using
+        request.CookieContainer = Cookies
+        If body IsNot Nothing Then
+            request.ContentType = "application/x-www-form-urlencoded"
+            Dim bytes = System.Text.Encoding.UTF8.GetBytes(body)
+            Using s = request.GetRequestStream()
+                s.Write(bytes, 0, bytes.Length)
+            End Using
+        End If
         Using response = CType(request.GetResponse(), HttpWebResponse)
             Dim html = New IO.StreamReader(response.GetResponseStream()).ReadToEnd()
-            Return New WebForm With {.Url = Url, .Html = html, .Location = response.Headers("Location")}
+            Return New WebForm With {.Url = Url, .Cookies = Cookies, .Html = html, .Location = response.Headers("Location")}
         End Using
     End Function
 
