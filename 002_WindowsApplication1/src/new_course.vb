@@ -16,7 +16,7 @@ Public Class new_course
 #End Region
 
     Private Sub btnsav_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsav.Click
-        Dim cn As New SqlConnection("server=server;uid=sa;pwd=;database=torrevik")
+        Dim cn As New SqlConnection(ConfigurationManager.ConnectionStrings("torrevik").ConnectionString)
         Dim cmd As New SqlCommand
         cmd.Connection = cn
         cmd.CommandType = CommandType.StoredProcedure
@@ -28,13 +28,16 @@ Public Class new_course
         p = cmd.Parameters.Add("@cid", SqlDbType.Int)
         p.Direction = ParameterDirection.Output
         cn.Open()
-        cmd.ExecuteNonQuery()
-        Dim x As Integer
-        ' @cid holds the new course number only after ExecuteNonQuery returns; a DBNull value
-        ' would make CInt throw.
-        x = CInt(p.Value)
-        txtcid.Text = CStr(x)
-        cn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+            Dim x As Integer
+            ' @cid holds the new course number only after ExecuteNonQuery returns; a DBNull value
+            ' would make CInt throw.
+            x = CInt(p.Value)
+            txtcid.Text = CStr(x)
+        Finally
+            cn.Close()
+        End Try
         ' Save stays off until Cancel/New, so one filled form inserts only one course.
         btnsav.Enabled = False
     End Sub
