@@ -31,22 +31,25 @@ Public Class closeaccount
         'Put user code to initialize the page here
     End Sub
     Private Sub btnsub_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsub.Click
-        Dim constr As String = "server=server;uid=sa;pwd=;database=evtera"
+        Dim constr As String = ConfigurationManager.ConnectionStrings("evtera").ConnectionString
         Dim strsql As String = "delete newaccount where acno=@acno and acpwd=@pwd"
         Dim objcon As SqlConnection = New SqlConnection(constr)
         Dim objcmd As SqlCommand = New SqlCommand(strsql, objcon)
         Dim n As Integer
         objcon.Open()
-        objcmd.Parameters.Add("@acno", txtacno.Text)
-        objcmd.Parameters.Add("@pwd", txtpwd.Text)
-        n = objcmd.ExecuteNonQuery()
-        If n < 1 Then
-            Label3.Text = "Account No or Password is wrong"
-        Else
-            Label3.Text = "Account Deleted..."
-        End If
-        btnsub.Enabled = False
-        objcon.Close()
+        Try
+            objcmd.Parameters.Add("@acno", txtacno.Text)
+            objcmd.Parameters.Add("@pwd", txtpwd.Text)
+            n = objcmd.ExecuteNonQuery()
+            If n < 1 Then
+                Label3.Text = "Account No or Password is wrong"
+            Else
+                Label3.Text = "Account Deleted..."
+            End If
+            btnsub.Enabled = False
+        Finally
+            objcon.Close()
+        End Try
 
     End Sub
     Private Sub btncan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncan.Click

@@ -32,8 +32,7 @@ Public Class newaccount
         '
         'SqlConnection1
         '
-        Me.SqlConnection1.ConnectionString = "workstation id=""PP-12"";packet size=4096;user id=sa;data source=server;persist sec" & _
-        "urity info=False;initial catalog=evtera"
+        Me.SqlConnection1.ConnectionString = ConfigurationManager.ConnectionStrings("evtera").ConnectionString
         '
         'SqlSelectCommand1
         '
@@ -93,16 +92,19 @@ Public Class newaccount
 
     Private Sub btnsub_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsub.Click
         SqlConnection1.Open()
-        SqlCommand1.Parameters("@acno").Value = txtacno.Text
-        SqlCommand1.Parameters("@uname").Value = txtuid.Text
-        SqlCommand1.Parameters("@pwd").Value = txtpwd.Text
-        SqlCommand1.Parameters("@atype").Value = ddlactype.SelectedItem.Text
-        SqlCommand1.Parameters("@aod").Value = txtaod.Text
-        SqlCommand1.Parameters("@obal").Value = txtobal.Text
-        SqlCommand1.ExecuteNonQuery()
-        Label7.Text = "record inserted"
-        btnsub.Enabled = False
-        SqlConnection1.Close()
+        Try
+            SqlCommand1.Parameters("@acno").Value = txtacno.Text
+            SqlCommand1.Parameters("@uname").Value = txtuid.Text
+            SqlCommand1.Parameters("@pwd").Value = txtpwd.Text
+            SqlCommand1.Parameters("@atype").Value = ddlactype.SelectedItem.Text
+            SqlCommand1.Parameters("@aod").Value = txtaod.Text
+            SqlCommand1.Parameters("@obal").Value = txtobal.Text
+            SqlCommand1.ExecuteNonQuery()
+            Label7.Text = "record inserted"
+            btnsub.Enabled = False
+        Finally
+            SqlConnection1.Close()
+        End Try
     End Sub
 
     Private Sub SqlDataAdapter1_RowUpdated(ByVal sender As Object, ByVal e As System.Data.SqlClient.SqlRowUpdatedEventArgs)

@@ -46,47 +46,56 @@ Public Class updateaccount
 
         Dim constr As String
         Dim sqlstr As String
-        constr = "server=server;uid=sa;pwd=;database=evtera"
+        constr = ConfigurationManager.ConnectionStrings("evtera").ConnectionString
         sqlstr = "select * from newaccount where acno=@acno"
         Dim con As SqlConnection = New SqlConnection(constr)
         Dim cmd As SqlCommand = New SqlCommand(sqlstr, con)
         con.Open()
-        cmd.Parameters.Add("@acno", txtacno.Text)
-        Dim dr As SqlDataReader = cmd.ExecuteReader
-        If Not dr.Read() Then
-            Label8.Text = "Record Doen't Exist"
-        Else
-            txtacname.Text = dr.GetString(0)
-            txtacpwd.Text = dr.GetString(1)
-            Dim typeItem As System.Web.UI.WebControls.ListItem = ddlactype.Items.FindByText(dr.GetString(4))
-            If Not typeItem Is Nothing Then
-                ddlactype.ClearSelection()
-                typeItem.Selected = True
+        Try
+            cmd.Parameters.Add("@acno", txtacno.Text)
+            Dim dr As SqlDataReader = cmd.ExecuteReader
+            If Not dr.Read() Then
+                Label8.Text = "Record Doen't Exist"
+            Else
+                txtacname.Text = dr.GetString(0)
+                txtacpwd.Text = dr.GetString(1)
+                Dim typeItem As System.Web.UI.WebControls.ListItem = ddlactype.Items.FindByText(dr.GetString(4))
+                If Not typeItem Is Nothing Then
+                    ddlactype.ClearSelection()
+                    typeItem.Selected = True
+                End If
+                txtacod.Text = dr.GetDateTime(3).ToString
+                txtod.Text = dr.GetInt64(5).ToString
             End If
-            txtacod.Text = dr.GetDateTime(3).ToString
-            txtod.Text = dr.GetInt64(5).ToString
-        End If
-        btnsrc.Enabled = False
-        con.Close()
+            btnsrc.Enabled = False
+        Finally
+            con.Close()
+        End Try
     End Sub
 
     Private Sub btnup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnup.Click
         Dim constr As String, sqlstr As String
-        constr = "server=server;uid=sa;pwd=;database=evtera"
+        constr = ConfigurationManager.ConnectionStrings("evtera").ConnectionString
         sqlstr = "update newaccount set acname=@aname,acpwd=@pwd,acdate=@aod,actype=@atype,obal=@obal where acno=@acno"
         Dim con As SqlConnection = New SqlConnection(constr)
         Dim cmd As SqlCommand = New SqlCommand(sqlstr, con)
         con.Open()
-        cmd.Parameters.Add("@acno", txtacno.Text)
-        cmd.Parameters.Add("@aname", txtacname.Text)
-        cmd.Parameters.Add("@pwd", txtacpwd.Text)
-        cmd.Parameters.Add("@aod", txtacod.Text)
-        cmd.Parameters.Add("@atype", ddlactype.SelectedItem.Value)
-        cmd.Parameters.Add("@obal", txtod.Text)
-        cmd.ExecuteNonQuery()
-        Label8.Text = "ACCOUNT UPDATED..."
-        btnup.Enabled = False
-        con.Close()
+        Try
+            cmd.Parameters.Add("@acno", txtacno.Text)
+            cmd.Parameters.Add("@aname", txtacname.Text)
+            cmd.Parameters.Add("@pwd", txtacpwd.Text)
+            cmd.Parameters.Add("@aod", txtacod.Text)
+            cmd.Parameters.Add("@atype", ddlactype.SelectedItem.Value)
+            cmd.Parameters.Add("@obal", txtod.Text)
+            If cmd.ExecuteNonQuery() < 1 Then
+                Label8.Text = "Record Doen't Exist"
+            Else
+                Label8.Text = "ACCOUNT UPDATED..."
+            End If
+            btnup.Enabled = False
+        Finally
+            con.Close()
+        End Try
     End Sub
 
     Private Sub btncan_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncan.Click

@@ -19,6 +19,12 @@ Public Class AccountTests
         Dim cancelled = page.Post("btncan", "txtacno=1", "txtuid=Ann", "txtobal=5")
         Assert.False(cancelled.Disabled("btnsub"))
         Assert.Equal("", cancelled.Text("txtacno") & cancelled.Text("txtuid") & cancelled.Text("txtobal"))
+        ' A refused entry leaves no connection open.
+        Dim open = WebForm.StandInConnections()
+        For i = 1 To 5
+            Assert.Throws(Of Net.WebException)(Function() OpenAccount("none"))
+        Next
+        Assert.InRange(WebForm.StandInConnections(), 0, open + 1)
     End Sub
 
     <Fact>
