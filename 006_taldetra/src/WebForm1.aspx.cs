@@ -4,6 +4,7 @@ namespace taldetra
 	using System.Web;
 	using System.Web.UI.WebControls;
 	using System.Web.UI.HtmlControls;
+	using System.Configuration;
 	using System.Data.SqlClient;
 	/// <summary>
 	/// Summary description for WebForm1.
@@ -61,7 +62,7 @@ namespace taldetra
 		
 		private void btnsav_Click(object sender,EventArgs e)
 		{
-			string conString="server=server;uid=sa;pwd=;database=n19";
+			string conString=ConfigurationManager.ConnectionStrings["n19"].ConnectionString;
 
 			string sqlString="insert into account values(@no,@nf,@lf,@ad,@ba,@dp)";
 
@@ -70,14 +71,20 @@ namespace taldetra
 			SqlCommand cmd=new SqlCommand(sqlString,conn);
 
 			conn.Open();
-			cmd.Parameters.Add("@no",int.Parse(txtno.Text));
-			cmd.Parameters.Add("@nf",txtnf.Text);
-			cmd.Parameters.Add("@lf",txtlf.Text);
-			cmd.Parameters.Add("@ad",TextBox4.Text);
-			cmd.Parameters.Add("@ba",int.Parse(txtba.Text));
-			cmd.Parameters.Add("@dp",DateTime.Parse(txtdp.Text));
-			cmd.ExecuteNonQuery();
-			conn.Close();
+			try
+			{
+				cmd.Parameters.Add("@no",int.Parse(txtno.Text));
+				cmd.Parameters.Add("@nf",txtnf.Text);
+				cmd.Parameters.Add("@lf",txtlf.Text);
+				cmd.Parameters.Add("@ad",TextBox4.Text);
+				cmd.Parameters.Add("@ba",int.Parse(txtba.Text));
+				cmd.Parameters.Add("@dp",DateTime.Parse(txtdp.Text));
+				cmd.ExecuteNonQuery();
+			}
+			finally
+			{
+				conn.Close();
+			}
 			message.Text="Account open";
 		}
 		private void btncan_Click(object sender,EventArgs e)

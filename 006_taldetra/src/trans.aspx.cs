@@ -4,6 +4,7 @@ namespace taldetra
 	using System.Web;
 	using System.Web.UI.WebControls;
 	using System.Web.UI.HtmlControls;
+	using System.Configuration;
 	using System.Data.SqlClient;
 	/// <summary>
 	/// Summary description for trans.
@@ -55,74 +56,84 @@ namespace taldetra
 		{
 			string sqlString,status;
 			status="";
-			string conString="server=server;uid=sa;pwd=;database=n19";
+			string conString=ConfigurationManager.ConnectionStrings["n19"].ConnectionString;
 			SqlConnection con=new SqlConnection(conString);
 			SqlCommand cmd=new SqlCommand();
 			cmd.Connection=con;
-			if(int.Parse(ddltyp.SelectedValue)==1)
+			try
 			{
-				int am=int.Parse(txtam.Text);
-				con.Open();
-				if(am>0)
+				if(int.Parse(ddltyp.SelectedValue)==1)
 				{
-					status="accepted";
-					sqlString="update account set balance=balance + @am where ano=@ano";
+					int am=int.Parse(txtam.Text);
+					con.Open();
+					if(am>0)
+					{
+						status="accepted";
+						sqlString="update account set balance=balance + @am where ano=@ano";
+						cmd.CommandText=sqlString;
+						cmd.Parameters.Add("@am",am);
+						cmd.Parameters.Add("@ano",int.Parse(txtno.Text));
+						if(cmd.ExecuteNonQuery()>0)
+							message.Text="Successfully Deposited";
+						else
+						{
+							status="rejected";
+							message.Text="Invalid account number";
+						}
+					}
+					else
+					{
+						status="rejected";
+						message.Text="Invalid amount";
+					}
+				}
+				else if(int.Parse(ddltyp.SelectedValue)==2)
+				{
+					sqlString="select balance from account where ano=@ano";
 					cmd.CommandText=sqlString;
-					cmd.Parameters.Add("@am",am);
 					cmd.Parameters.Add("@ano",int.Parse(txtno.Text));
-					cmd.ExecuteNonQuery();
+					con.Open();
+					int bal=Convert.ToInt32(cmd.ExecuteScalar());
+					int am=int.Parse(txtam.Text);
+					if(am<=0)
+					{
+						status="rejected";
+						message.Text="Invalid amount";
+					}
+					else if(bal>am)
+					{
+						status="accepted";
+						sqlString="update account set balance=balance - @am where ano=@ano";
+								cmd.Parameters.Clear();
+						cmd.CommandText=sqlString;
+						cmd.Parameters.Add("@am",int.Parse(txtam.Text));
+						cmd.Parameters.Add("@ano",int.Parse(txtno.Text));
+						cmd.ExecuteNonQuery();
 
-					message.Text="Successfully Deposited";
+						message.Text="Successfully Withdrawn";
+					}
+					else
+					{
+						status="rejected";
+						message.Text="Sorry insufficent Balance";
+
+					}
 				}
-				else
-				{
-					status="rejected";
-					message.Text="Invalid amount";
-				}
-			}
-			else if(int.Parse(ddltyp.SelectedValue)==2)
-			{
-				sqlString="select balance from account where ano=@ano";
+
+				sqlString="insert into trans values(@no,@ty,@td,@ta,@st)";
+				cmd.Parameters.Clear();
 				cmd.CommandText=sqlString;
-				cmd.Parameters.Add("@ano",int.Parse(txtno.Text));
-				con.Open();
-				int bal=(int)cmd.ExecuteScalar();
-				int am=int.Parse(txtam.Text);
-				if(am<=0)
-				{
-					status="rejected";
-					message.Text="Invalid amount";
-				}
-				else if(bal>am)
-				{
-					status="accepted";
-					sqlString="update account set balance=balance - @am where ano=@ano";
-							cmd.Parameters.Clear();
-					cmd.CommandText=sqlString;
-					cmd.Parameters.Add("@am",int.Parse(txtam.Text));
-					cmd.Parameters.Add("@ano",int.Parse(txtno.Text));
-					cmd.ExecuteNonQuery();
-
-					message.Text="Successfully Withdrawn";
-				}
-				else
-				{
-					status="rejected";
-					message.Text="Sorry insufficent Balance";
-
-				}
+				cmd.Parameters.Add("@no",int.Parse(txtno.Text));
+				cmd.Parameters.Add("@ty",ddltyp.SelectedItem.Text);
+				cmd.Parameters.Add("@td",DateTime.Now);
+				cmd.Parameters.Add("@ta",int.Parse(txtam.Text));
+				cmd.Parameters.Add("@st",status);
+				cmd.ExecuteNonQuery();
 			}
-
-			sqlString="insert into trans values(@no,@ty,@td,@ta,@st)";
-			cmd.Parameters.Clear();
-			cmd.CommandText=sqlString;
-			cmd.Parameters.Add("@no",int.Parse(txtno.Text));
-			cmd.Parameters.Add("@ty",ddltyp.SelectedItem.Text);
-			cmd.Parameters.Add("@td",DateTime.Now);
-			cmd.Parameters.Add("@ta",int.Parse(txtam.Text));
-			cmd.Parameters.Add("@st",status);
-			cmd.ExecuteNonQuery();
-			con.Close();
+			finally
+			{
+				con.Close();
+			}
 
 		} 
 		

@@ -74,6 +74,8 @@ namespace taldetra.Tests
 			Assert.Equal("Invalid amount", Transact(Number + 2, 1, 0));
 			Assert.Equal(150, Query("select balance from account where ano=@ano", Number + 2));
 			Assert.Equal("accepted,rejected", Query("select string_agg(status, ',' order by tdate) from trans where ano=@ano", Number + 2));
+			Assert.Equal("Invalid account number", Transact(Number + 4, 1, 50));
+			Assert.Equal("rejected", Query("select string_agg(status, ',' order by tdate) from trans where ano=@ano", Number + 4));
 		}
 
 		[Fact]
@@ -85,6 +87,7 @@ namespace taldetra.Tests
 			Assert.Equal("Invalid amount", Transact(Number + 3, 2, -5));
 			Assert.Equal(70, Query("select balance from account where ano=@ano", Number + 3));
 			Assert.Equal("accepted,rejected,rejected", Query("select string_agg(status, ',' order by tdate) from trans where ano=@ano", Number + 3));
+			Assert.Equal("Sorry insufficent Balance", Transact(Number + 5, 2, 50));
 		}
 
 		[Fact]
