@@ -21,7 +21,7 @@ Public Class WebForm1
     End Sub
 
     Private Sub btnlog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnlog.Click
-        Dim str As String = "server=server;uid=sa;pwd=;database=vallavex"
+        Dim str As String = ConfigurationManager.ConnectionStrings("vallavex").ConnectionString
         Dim sql As String = "select * from users where uid=@uid and pass=@pwd and cat=@cat"
 
         Dim con As New System.Data.SqlClient.SqlConnection(str)
@@ -41,12 +41,13 @@ Public Class WebForm1
             lblmsg.Text = "Uid or pwd or cat is wrong"
         Else
 
+            Session("cat") = ddlcat.SelectedItem.Value
             If ddlcat.SelectedItem.Value = "manager" Then
-                Response.Redirect("manager.aspx")
+                Response.Redirect("manager.aspx", False)
             ElseIf ddlcat.SelectedItem.Value = "cashier" Then
-                Response.Redirect("cashier.aspx")
+                Response.Redirect("cashier.aspx", False)
             ElseIf ddlcat.SelectedItem.Value = "customer" Then
-                Response.Redirect("customer.aspx")
+                Response.Redirect("customer.aspx", False)
             End If
 
         End If

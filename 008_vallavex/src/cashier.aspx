@@ -1,4 +1,5 @@
 <%@ Page Language="C#" %>
+<% if ((string)Session["cat"] != "cashier") Response.Redirect("WebForm1.aspx"); %>
 <html>
 <head><title>cashier</title></head>
 <body>

@@ -39,17 +39,23 @@ Public Class closeaccount
         Dim cm As SqlCommand
         Dim cs As String
         Dim sql As String
-        cs = "server=server;uid=sa;pwd=;database=vallavex"
+        cs = ConfigurationManager.ConnectionStrings("vallavex").ConnectionString
         sql = "delete newaccount where acno=@acno and pwd=@pwd"
         cn = New SqlConnection(cs)
         cm = New SqlCommand(sql, cn)
         cn.Open()
-        cm.Parameters.Add("@acno", txtacno.Text)
-        cm.Parameters.Add("@pwd", txtpwd.Text)
-        cm.ExecuteNonQuery()
-        lblmsg.Text = "Account Closed..."
-        btnsub.Enabled = False
-        cn.Close()
+        Try
+            cm.Parameters.Add("@acno", txtacno.Text)
+            cm.Parameters.Add("@pwd", txtpwd.Text)
+            If cm.ExecuteNonQuery() < 1 Then
+                lblmsg.Text = "Wrong Account No or Password..."
+            Else
+                lblmsg.Text = "Account Closed..."
+                btnsub.Enabled = False
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Sub
 
     Private Sub btncan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncan.Click

@@ -1,4 +1,5 @@
 <%@ Page Language="C#" %>
+<% if ((string)Session["cat"] != "customer") Response.Redirect("WebForm1.aspx"); %>
 <html>
 <head><title>customer</title></head>
 <body>

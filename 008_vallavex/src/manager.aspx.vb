@@ -20,6 +20,7 @@ Public Class manager
 
     Private Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Put user code to initialize the page here
+        If Session("cat") <> "manager" Then Response.Redirect("WebForm1.aspx")
     End Sub
 
     Private Sub btnnew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnnew.Click

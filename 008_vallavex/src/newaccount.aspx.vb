@@ -21,29 +21,35 @@ Public Class newaccount
     End Sub
 
     Private Sub btnsub_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsub.Click
+        If txtpwd.Text <> txtcpwd.Text Then
+            lblmsg.Text = "Password and Confirm Password differ..."
+            Exit Sub
+        End If
 
-
-        Dim str As String = "server=server;uid=sa;pwd=;database=vallavex"
+        Dim str As String = ConfigurationManager.ConnectionStrings("vallavex").ConnectionString
         Dim sql As String = "insert into newaccount values(@acno,@aname,@uname,@pwd,@cpwd,@atype,@aod,@obal)"
 
         Dim con As New System.Data.SqlClient.SqlConnection(str)
         Dim cmd As New System.Data.SqlClient.SqlCommand(sql, con)
 
         con.Open()
+        Try
 
-        cmd.Parameters.Add("@acno", txtacno.Text)
-        cmd.Parameters.Add("@aname", txtaname.Text)
-        cmd.Parameters.Add("@uname", txtuname.Text)
-        cmd.Parameters.Add("@pwd", txtpwd.Text)
-        cmd.Parameters.Add("@cpwd", txtcpwd.Text)
-        cmd.Parameters.Add("@atype", ddlatype.SelectedItem.Text)
-        cmd.Parameters.Add("@aod", txtaod.Text)
-        cmd.Parameters.Add("@obal", txtobal.Text)
+            cmd.Parameters.Add("@acno", txtacno.Text)
+            cmd.Parameters.Add("@aname", txtaname.Text)
+            cmd.Parameters.Add("@uname", txtuname.Text)
+            cmd.Parameters.Add("@pwd", txtpwd.Text)
+            cmd.Parameters.Add("@cpwd", txtcpwd.Text)
+            cmd.Parameters.Add("@atype", ddlatype.SelectedItem.Text)
+            cmd.Parameters.Add("@aod", txtaod.Text)
+            cmd.Parameters.Add("@obal", txtobal.Text)
 
-        cmd.ExecuteNonQuery()
-        lblmsg.Text = "Account Opened..."
-        btnsub.Enabled = False
-        con.Close()
+            cmd.ExecuteNonQuery()
+            lblmsg.Text = "Account Opened..."
+            btnsub.Enabled = False
+        Finally
+            con.Close()
+        End Try
 
     End Sub
 

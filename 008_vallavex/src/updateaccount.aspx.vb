@@ -51,27 +51,30 @@ Public Class updateaccount
         Dim cm As SqlCommand
         Dim cs As String
         Dim sql As String
-        cs = "server=server;uid=sa;pwd=;database=vallavex"
+        cs = ConfigurationManager.ConnectionStrings("vallavex").ConnectionString
         sql = "select * from newaccount where acno=@acno"
         cn = New SqlConnection(cs)
         cm = New SqlCommand(sql, cn)
         cn.Open()
-        cm.Parameters.Add("@acno", txtacno.Text)
-        Dim dr As SqlDataReader
-        dr = cm.ExecuteReader
-        If dr.Read = False Then
-            lblmsg.Text = "Wrong Account No..."
-        Else
-            txtaname.Text = dr.GetString(1)
-            txtuname.Text = dr.GetString(2)
-            txtpwd.Text = dr.GetString(3)
-            txtcpwd.Text = dr.GetString(4)
-            ddlatype.SelectedIndex = ddlatype.Items.IndexOf(ddlatype.Items.FindByText(dr.GetString(5)))
-            txtaod.Text = dr.GetDateTime(6)
-            txtobal.Text = dr.GetInt64(7)
-        End If
-        btnser.Enabled = False
-        cn.Close()
+        Try
+            cm.Parameters.Add("@acno", txtacno.Text)
+            Dim dr As SqlDataReader
+            dr = cm.ExecuteReader
+            If dr.Read = False Then
+                lblmsg.Text = "Wrong Account No..."
+            Else
+                txtaname.Text = dr.GetString(1)
+                txtuname.Text = dr.GetString(2)
+                txtpwd.Text = dr.GetString(3)
+                txtcpwd.Text = dr.GetString(4)
+                ddlatype.SelectedIndex = ddlatype.Items.IndexOf(ddlatype.Items.FindByText(dr.GetString(5)))
+                txtaod.Text = dr.GetDateTime(6)
+                txtobal.Text = dr.GetInt64(7)
+            End If
+            btnser.Enabled = False
+        Finally
+            cn.Close()
+        End Try
     End Sub
 
     Private Sub btnsub_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsub.Click
@@ -79,23 +82,33 @@ Public Class updateaccount
         Dim cm As SqlCommand
         Dim cs As String
         Dim sql As String
-        cs = "server=server;uid=sa;pwd=;database=vallavex"
+        If txtpwd.Text <> txtcpwd.Text Then
+            lblmsg.Text = "Password and Confirm Password differ..."
+            Exit Sub
+        End If
+        cs = ConfigurationManager.ConnectionStrings("vallavex").ConnectionString
         sql = "update newaccount set acno=@acno,aname=@aname,uname=@uname,pwd=@pwd,cpwd=@cpwd,atype=@atype,aod=@aod,obal=@obal where acno=@acno"
         cn = New SqlConnection(cs)
         cm = New SqlCommand(sql, cn)
         cn.Open()
-        cm.Parameters.Add("@acno", txtacno.Text)
-        cm.Parameters.Add("@aname", txtaname.Text)
-        cm.Parameters.Add("@uname", txtuname.Text)
-        cm.Parameters.Add("@pwd", txtpwd.Text)
-        cm.Parameters.Add("@cpwd", txtcpwd.Text)
-        cm.Parameters.Add("@atype", ddlatype.SelectedItem.Text)
-        cm.Parameters.Add("@aod", txtaod.Text)
-        cm.Parameters.Add("@obal", txtobal.Text)
-        cm.ExecuteNonQuery()
-        lblmsg.Text = "Account Updated..."
-        btnsub.Enabled = False
-        cn.Close()
+        Try
+            cm.Parameters.Add("@acno", txtacno.Text)
+            cm.Parameters.Add("@aname", txtaname.Text)
+            cm.Parameters.Add("@uname", txtuname.Text)
+            cm.Parameters.Add("@pwd", txtpwd.Text)
+            cm.Parameters.Add("@cpwd", txtcpwd.Text)
+            cm.Parameters.Add("@atype", ddlatype.SelectedItem.Text)
+            cm.Parameters.Add("@aod", txtaod.Text)
+            cm.Parameters.Add("@obal", txtobal.Text)
+            If cm.ExecuteNonQuery() < 1 Then
+                lblmsg.Text = "Wrong Account No..."
+            Else
+                lblmsg.Text = "Account Updated..."
+                btnsub.Enabled = False
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Sub
 
     Private Sub btncan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncan.Click

@@ -17,7 +17,11 @@ Public Class VallavexTests
 
     <Fact>
     Public Sub ManagerLogsInToManagerPage()
-        Assert.Equal("/vallavex/manager.aspx", LogIn("manager1", "mpass", "manager").Location)
+        Dim open = WebForm.StandInConnections()
+        For i = 1 To 5
+            Assert.Equal("/vallavex/manager.aspx", LogIn("manager1", "mpass", "manager").Location)
+        Next
+        Assert.InRange(WebForm.StandInConnections(), 0, open + 1)
     End Sub
 
     <Fact>
@@ -30,7 +34,8 @@ Public Class VallavexTests
 
     <Fact>
     Public Sub ManagerButtonsOpenTheAccountPages()
-        Dim manager = WebForm.Open("vallavex/manager.aspx")
+        Assert.Equal("/vallavex/WebForm1.aspx", WebForm.Open("vallavex/manager.aspx").Location)
+        Dim manager = WebForm.Open("vallavex/manager.aspx", LogIn("manager1", "mpass", "manager").Cookies)
         Assert.Equal("/vallavex/newaccount.aspx", manager.Post("btnnew").Location)
         Assert.Equal("/vallavex/updateaccount.aspx", manager.Post("btnupd").Location)
         Assert.Equal("/vallavex/closeaccount.aspx", manager.Post("btnclose").Location)
@@ -72,7 +77,11 @@ Public Class VallavexTests
     <Fact>
     Public Sub CloseDeletesTheAccountAndCancelClears()
         OpenAccount(Number & "4")
-        Dim closed = WebForm.Open("vallavex/closeaccount.aspx").Post("btnsub", "txtacno=" & Number & "4", "txtpwd=pw1")
+        Dim close = WebForm.Open("vallavex/closeaccount.aspx")
+        Dim refused = close.Post("btnsub", "txtacno=" & Number & "4", "txtpwd=bad")
+        Assert.Equal("Wrong Account No or Password...", refused.Text("lblmsg"))
+        Assert.False(refused.Disabled("btnsub"))
+        Dim closed = close.Post("btnsub", "txtacno=" & Number & "4", "txtpwd=pw1")
         Assert.Equal("Account Closed...", closed.Text("lblmsg"))
         Assert.Equal("Wrong Account No...", Search(Number & "4").Text("lblmsg"))
         Dim cancelled = closed.Post("btncan", "txtacno=" & Number & "4")
