@@ -28,7 +28,7 @@ Public Class Form1
     Private Sub op1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles op4.Click, _
             op3.Click, op2.Click, op1.Click, Menuplus.Click, Menumulti.Click, Menudiv.Click
         If op = "b" Then
-            num1 = Long.Parse(scr.Text)
+            Long.TryParse(scr.Text, num1)
             op = sender.Text
             scr.Text = ""
         Else
@@ -41,25 +41,34 @@ Public Class Form1
         End If
     End Sub
     Private Sub eq_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles eq.Click, Menuequ.Click
-        num2 = Long.Parse(scr.Text)
+        ' An empty screen, right after an operator, counts as 0.
+        Long.TryParse(scr.Text, num2)
         Dim result As Long
-        Select Case op
-            Case "+"
-                result = num1 + num2
-            Case "-"
-                result = num1 - num2
-            Case "*"
-                result = num1 * num2
-            Case "/"
-                ' On zero, result stays 0, and the screen shows 0.
-                If (num2 = 0) Then
-                    System.Windows.Forms.MessageBox.Show("please enter specified value")
-                Else
-                    ' / yields a Double, rounded half to even when stored in a Long, so 7 / 2
-                    ' gives 4.
-                    result = num1 / num2
-                End If
-        End Select
+        Try
+            Select Case op
+                Case "+"
+                    result = num1 + num2
+                Case "-"
+                    result = num1 - num2
+                Case "*"
+                    result = num1 * num2
+                Case "/"
+                    ' On zero, result stays 0, and the screen shows 0.
+                    If (num2 = 0) Then
+                        System.Windows.Forms.MessageBox.Show("please enter specified value")
+                    Else
+                        ' / yields a Double, rounded half to even when stored in a Long, so 7 / 2
+                        ' gives 4.
+                        result = num1 / num2
+                    End If
+                Case Else
+                    ' No operator pending: the number on the screen stays.
+                    result = num2
+            End Select
+        Catch ex As OverflowException
+            ' A result past a Long's range is refused as division by zero is.
+            System.Windows.Forms.MessageBox.Show("please enter specified value")
+        End Try
         scr.Text = result
         op = "b"
     End Sub

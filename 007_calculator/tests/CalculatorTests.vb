@@ -53,6 +53,37 @@ Public Class CalculatorTests
     End Sub
 
     <Fact>
+    Public Sub EmptyScreenCountsAsZeroAndEqualsAloneKeepsTheNumber()
+        For Each sum In {({"+", "3", "="}, "3"), ({"2", "+", "="}, "2"), ({"2", "+", "3", "=", "="}, "5")}
+            Using form = Shown()
+                Assert.Equal(sum.Item2, Press(form, sum.Item1))
+            End Using
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub DivisionByZeroAndOverflowShowTheMessageAndZero()
+        Dim nines = Enumerable.Repeat("9", 10)
+        For Each keys In {New String() {"7", "/", "0", "="}, nines.Concat({"*"}).Concat(nines).Concat({"="}).ToArray()}
+            Using form = Shown()
+                ' Closes the message box that the calculator shows, from inside its modal loop.
+                Dim boxes = 0
+                Dim closer As New Timer With {.Interval = 100}
+                AddHandler closer.Tick, Sub()
+                                            For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot form).ToList()
+                                                box.Close()
+                                                boxes += 1
+                                            Next
+                                        End Sub
+                closer.Start()
+                Assert.Equal("0", Press(form, keys))
+                closer.Stop()
+                Assert.Equal(1, boxes)
+            End Using
+        Next
+    End Sub
+
+    <Fact>
     Public Sub MenuOperatorsDoAsTheButtons()
         Using form = Shown()
             Press(form, "1", "2")
