@@ -12,8 +12,8 @@ Public Class document
 
     Private Sub document_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
 
-        ' Keeps the text box sized to the client area after each resize.
-        Me.txtscr.Size = Me.ClientSize
+        ' Keeps the text box filling the client area below its top after each resize.
+        Me.txtscr.Size = New Size(Me.ClientSize.Width, Me.ClientSize.Height - Me.txtscr.Top)
 
     End Sub
 
