@@ -16,19 +16,22 @@ Public Class CalculatorTests
         Return form
     End Function
 
+    ' Presses the keys on a newly shown calculator and gives its screen's text.
+    Private Shared Function ScreenAfter(ParamArray keys() As String) As String
+        Using form = Shown()
+            Return Press(form, keys)
+        End Using
+    End Function
+
     <Fact>
     Public Sub DigitsAppendUpToTen()
-        Using form = Shown()
-            Assert.Equal("1234567890", Press(form, "1", "2", "3", "4", "5", "6", "7", "8", "9", "0", "1", "2"))
-        End Using
+        Assert.Equal("1234567890", ScreenAfter("1", "2", "3", "4", "5", "6", "7", "8", "9", "0", "1", "2"))
     End Sub
 
     <Fact>
     Public Sub EachOperatorComputesOnEquals()
         For Each sum In {({"1", "2", "+", "3", "="}, "15"), ({"9", "-", "4", "="}, "5"), ({"6", "*", "7", "="}, "42")}
-            Using form = Shown()
-                Assert.Equal(sum.Item2, Press(form, sum.Item1))
-            End Using
+            Assert.Equal(sum.Item2, ScreenAfter(sum.Item1))
         Next
     End Sub
 
@@ -47,17 +50,13 @@ Public Class CalculatorTests
 
     <Fact>
     Public Sub DivisionRoundsHalfToEven()
-        Using form = Shown()
-            Assert.Equal("4", Press(form, "7", "/", "2", "="))
-        End Using
+        Assert.Equal("4", ScreenAfter("7", "/", "2", "="))
     End Sub
 
     <Fact>
     Public Sub EmptyScreenCountsAsZeroAndEqualsAloneKeepsTheNumber()
         For Each sum In {({"+", "3", "="}, "3"), ({"2", "+", "="}, "2"), ({"2", "+", "3", "=", "="}, "5")}
-            Using form = Shown()
-                Assert.Equal(sum.Item2, Press(form, sum.Item1))
-            End Using
+            Assert.Equal(sum.Item2, ScreenAfter(sum.Item1))
         Next
     End Sub
 
