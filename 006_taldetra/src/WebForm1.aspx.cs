@@ -20,16 +20,16 @@ namespace taldetra
 		protected System.Web.UI.WebControls.TextBox txtno;
 		protected System.Web.UI.WebControls.Label Label4;
 		protected System.Web.UI.WebControls.TextBox txtnf;
-		protected System.Web.UI.WebControls.Label txtnl;
-		protected System.Web.UI.WebControls.Label txtad;
-		protected System.Web.UI.WebControls.TextBox TextBox4;
+		protected System.Web.UI.WebControls.Label Label5;
+		protected System.Web.UI.WebControls.Label Label6;
+		protected System.Web.UI.WebControls.TextBox txtad;
 		protected System.Web.UI.WebControls.Button btnsav;
 		protected System.Web.UI.WebControls.Button btncan;
 		protected System.Web.UI.WebControls.Label message;
 		protected System.Web.UI.WebControls.TextBox txtlf;
-		protected System.Web.UI.WebControls.Label txtbal;
+		protected System.Web.UI.WebControls.Label Label7;
 		protected System.Web.UI.WebControls.TextBox txtba;
-		protected System.Web.UI.WebControls.Label txtdp1;
+		protected System.Web.UI.WebControls.Label Label8;
 		protected System.Web.UI.WebControls.TextBox txtdp;
 		protected System.Web.UI.WebControls.Label Label1;
 	
@@ -76,7 +76,7 @@ namespace taldetra
 				cmd.Parameters.Add("@no",int.Parse(txtno.Text));
 				cmd.Parameters.Add("@nf",txtnf.Text);
 				cmd.Parameters.Add("@lf",txtlf.Text);
-				cmd.Parameters.Add("@ad",TextBox4.Text);
+				cmd.Parameters.Add("@ad",txtad.Text);
 				cmd.Parameters.Add("@ba",int.Parse(txtba.Text));
 				cmd.Parameters.Add("@dp",DateTime.Parse(txtdp.Text));
 				cmd.ExecuteNonQuery();
@@ -92,7 +92,7 @@ namespace taldetra
 			txtno.Text="";
 			txtnf.Text="";
 			txtlf.Text="";
-			TextBox4.Text="";
+			txtad.Text="";
 			txtba.Text="";
 			txtdp.Text="";
 			message.Text="";

@@ -14,7 +14,7 @@
 <asp:ListItem Value="1">Deposit</asp:ListItem>
 <asp:ListItem Value="2">Withdraw</asp:ListItem>
 </asp:DropDownList><br>
-<asp:Label id="txtnl" runat="server">Amount</asp:Label> <asp:TextBox id="txtam" runat="server" /><br>
+<asp:Label id="Label5" runat="server">Amount</asp:Label> <asp:TextBox id="txtam" runat="server" /><br>
 <asp:Button id="btnok" runat="server" Text="OK" /> <asp:Button id="btncan" runat="server" Text="Cancel" /><br>
 <asp:Label id="Label4" runat="server">Message:</asp:Label> <asp:Label id="message" runat="server" />
 </form>

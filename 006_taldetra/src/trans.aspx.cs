@@ -19,7 +19,7 @@ namespace taldetra
 		protected System.Web.UI.WebControls.Label Label3;
 		protected System.Web.UI.WebControls.TextBox txtno;
 		protected System.Web.UI.WebControls.Label Label4;
-		protected System.Web.UI.WebControls.Label txtnl;
+		protected System.Web.UI.WebControls.Label Label5;
 		protected System.Web.UI.WebControls.Button btncan;
 		protected System.Web.UI.WebControls.Label message;
 		protected System.Web.UI.WebControls.TextBox txtam;

@@ -48,7 +48,7 @@ namespace taldetra.Tests
 		static void OpenAccount(int ano, int balance)
 		{
 			Assert.Equal("Account open", Message(Post("WebForm1.aspx", "btnsav", "txtno=" + ano, "txtnf=Ann", "txtlf=Lee",
-				"TextBox4=12 Hill Road", "txtba=" + balance, "txtdp=12/16/2026")));
+				"txtad=12 Hill Road", "txtba=" + balance, "txtdp=12/16/2026")));
 		}
 
 		static string Transact(int ano, int type, int amount)
@@ -61,8 +61,8 @@ namespace taldetra.Tests
 		{
 			OpenAccount(Number + 1, 100);
 			Assert.Equal("12 Hill Road", Query("select address from account where ano=@ano", Number + 1));
-			string cancelled = Post("WebForm1.aspx", "btncan", "txtno=1", "TextBox4=x");
-			Assert.Contains("id=\"txtad\">Address<", cancelled);
+			string cancelled = Post("WebForm1.aspx", "btncan", "txtno=1", "txtad=x");
+			Assert.Contains("id=\"Label6\">Address<", cancelled);
 			Assert.DoesNotContain("value=\"x\"", cancelled);
 		}
 
