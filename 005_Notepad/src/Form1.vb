@@ -69,7 +69,7 @@ Public Class Form1
     Private Sub sfd_FileOk(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles sfd.FileOk
 
         Dim fileName As String
-        Dim ddo As New Notepad.document
+        Dim ddo As Notepad.document
 
         fileName = sfd.FileName
 
