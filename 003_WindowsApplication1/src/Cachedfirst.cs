@@ -80,8 +80,7 @@ namespace WindowsApplication1
 		/// </summary>
 		public virtual string GetCustomizedCacheKey(CrystalDecisions.Shared.RequestContext request)
 		{
-			string key = null;
-			return key;
+			return null;
 		}
 	}
 }
