@@ -30,11 +30,9 @@ Public Class new_course
         cn.Open()
         Try
             cmd.ExecuteNonQuery()
-            Dim x As Integer
             ' @cid holds the new course number only after ExecuteNonQuery returns; a DBNull value
             ' would make CInt throw.
-            x = CInt(p.Value)
-            txtcid.Text = CStr(x)
+            txtcid.Text = CStr(CInt(p.Value))
         Finally
             cn.Close()
         End Try
