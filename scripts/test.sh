@@ -21,7 +21,8 @@ stop() {
 trap stop EXIT
 bash scripts/db.sh && bash scripts/web.sh || exit 1
 if [ -z "${DISPLAY:-}" ]; then
-  Xvfb :99 -screen 0 1024x768x24 > /dev/null 2>&1 &
+  # -noreset: a server that resets when its last client leaves now and then refuses the next one.
+  Xvfb :99 -screen 0 1024x768x24 -noreset > /dev/null 2>&1 &
   xvfb=$!
   export DISPLAY=:99
   sleep 1
@@ -29,7 +30,13 @@ fi
 runner=${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
 passed=0 failed=0 status=0
 for dll in 00*/tests/bin/Debug/net48/*.Tests.dll; do
-  out=$(mono "$runner" "$dll" 2>&1) || status=1
+  # Mono can deadlock when the runner unloads a test app domain (a thread abort that lands in its timer
+  # thread's sort turns into an unhandled exception, whose exit waits on the unload). So an assembly runs
+  # in the runner's own domain, unless it has a config file of its own (002's connection string) to load;
+  # and a project that still hangs fails after ten minutes.
+  domains=denied
+  [ -f "$dll.config" ] && domains=ifavailable
+  out=$(timeout -k 10 600 mono "$runner" "$dll" -appdomains $domains 2>&1) || status=1
   echo "$out"
   counts=($(echo "$out" | grep -oE 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' | grep -oE '[0-9]+'))
   if [ ${#counts[@]} -eq 4 ]; then
